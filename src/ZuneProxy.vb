@@ -35,8 +35,9 @@ Public Class ZuneProxy
             .Add("catalog.zune.net")
             .Add("image.catalog.zune.net")
             .Add("info.music.metaservices.microsoft.com")
-            ' Buffered like the others, but ProcessZuneRequest has no case for this host, so its
-            ' responses pass through unchanged.
+            ' Answered by the proxy itself when blockWebtrends is set; otherwise buffered like the
+            ' others, but ProcessZuneRequest has no case for this host, so its responses pass
+            ' through unchanged.
             .Add("m.webtrends.com")
         End With
     End Sub
@@ -81,6 +82,7 @@ Public Class ZuneProxy
             ' other hosts are streamed to the client untouched.
             oS.bBufferResponse = True
         End If
+        If oS.hostname = "m.webtrends.com" AndAlso My.Settings.blockWebtrends Then oS.utilCreateResponseAndBypassServer()
     End Sub
 
     ''' <summary>
