@@ -2,18 +2,19 @@ Imports System.IO
 Imports System.Net
 
 ''' <summary>
-''' The program as it starts: frmMain shown with the database file beside the program, which
-''' holds one artist from an earlier run. The tests share it one at a time, since the settings and
-''' the proxy's port are shared too.
+''' The program as it starts with "Start with Zune Software" set: frmMain shown with the database
+''' file beside the program, which holds one artist from an earlier run. The tests share it one at
+''' a time, since the settings and the proxy's port are shared too.
 ''' </summary>
 Public Class AppFixture
     Implements IDisposable
 
     Public ReadOnly form As frmMain
+    Public ReadOnly proxyStartedAtLoad As Boolean
 
     Public Sub New()
         Settings.firstStart = False
-        Settings.startupProxy = False
+        Settings.startupProxy = True
         Dim dbFile As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ZuneDatabase.xml")
         File.Delete(dbFile)
         Dim earlier As ZuneDatabase = ZuneDatabase.Load(dbFile)
@@ -22,6 +23,7 @@ Public Class AppFixture
 
         form = Zune_Customs.My.MyProject.Forms.frmMain
         form.Show()
+        proxyStartedAtLoad = form.proxy.running
     End Sub
 
     Friend Shared ReadOnly Property Settings() As Zune_Customs.My.MySettings
