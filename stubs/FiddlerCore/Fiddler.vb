@@ -163,7 +163,7 @@ Public Class Session
             End Using
             response.Close()
         End If
-        upstreamAnswer = BuildAnswer()
+        If Not bBufferResponse Then upstreamAnswer = BuildAnswer()
     End Sub
 
     Friend Function GetAnswer() As Byte()
