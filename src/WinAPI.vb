@@ -21,7 +21,7 @@ Public Module WinAPI
     Public Function FindCloseUrlCache(ByVal hEnumHandle As IntPtr) As Boolean
     End Function
 
-    <DllImport("wininet.dll", EntryPoint:="DeleteUrlCacheEntryA", CharSet:=CharSet.Auto, CallingConvention:=CallingConvention.StdCall, SetLastError:=True)> _
+    <DllImport("wininet.dll", EntryPoint:="DeleteUrlCacheEntryW", CharSet:=CharSet.Auto, CallingConvention:=CallingConvention.StdCall, SetLastError:=True)> _
     Public Function DeleteUrlCacheEntry(<MarshalAs(UnmanagedType.LPWStr)> ByVal lpszUrlName As String) As Boolean
     End Function
 

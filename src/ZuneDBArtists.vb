@@ -27,9 +27,14 @@ Public Class ZuneDatabase
         End If
 
         Dim fs As New IO.FileStream(file, IO.FileMode.Open)
-        ' After deserializing, dbFile holds whatever the XML stored, not the file argument.
-        db = CType(xs.Deserialize(fs), ZuneDatabase)
-        fs.Close()
+        Try
+            db = CType(xs.Deserialize(fs), ZuneDatabase)
+        Finally
+            fs.Close()
+        End Try
+        ' The file may have been moved since it was saved, so the path it was read from wins over
+        ' the stored one.
+        db.dbFile = file
         Return db
     End Function
 

@@ -109,6 +109,7 @@ Public Class ZuneHelpers
             If response.StatusCode = Net.HttpStatusCode.OK Then
                 Return response.GetResponseStream
             Else
+                response.Close()
                 Return Nothing
             End If
         Catch ex As Exception

@@ -20,29 +20,33 @@ Public Class ZuneImage
             If _tmpImage Is Nothing Then
                 If isLocal Then
                     If IO.File.Exists(URI) Then
-                        Dim fs As New FileStream(URI, FileMode.Open, FileAccess.Read)
+                        ' GDI+ reads the stream for the image's whole life, so it is a copy in
+                        ' memory that is never closed, not the file.
+                        Dim fs As New MemoryStream(IO.File.ReadAllBytes(URI))
                         _tmpImage = Drawing.Image.FromStream(fs)
-                        fs.Close()
                     Else
                         _tmpImage = My.Resources._error
                     End If
                 Else
                     Dim webClient As New Net.WebClient
-                    Dim s = ZuneHelpers.IsURIOnline(URI)
                     ' The cached copy in the temp folder, named after UUID, is used whenever it
                     ' exists.
                     If Not IO.File.Exists(Constants.DIR_TEMP & UUID & ".img") Then
+                        Dim s = ZuneHelpers.IsURIOnline(URI)
                         If Not s Is Nothing Then
                             Try
-                                ' The image is decoded from the first response, then fetched a
-                                ' second time to write the cache file; if either step throws, the
-                                ' error bitmap is used.
-                                _tmpImage = Drawing.Image.FromStream(s)
-                                s.Close()
+                                ' The image is decoded from a copy in memory of the first
+                                ' response, then fetched a second time to write the cache file; if
+                                ' either step throws, the error bitmap is used.
+                                Dim copy As New MemoryStream
+                                s.CopyTo(copy)
+                                _tmpImage = Drawing.Image.FromStream(copy)
 
                                 webClient.DownloadFile(New Uri(URI), Constants.DIR_TEMP & UUID & ".img")
                             Catch ex As Exception
                                 _tmpImage = My.Resources._error
+                            Finally
+                                s.Close()
                             End Try
                             
                         Else

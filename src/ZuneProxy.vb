@@ -147,6 +147,8 @@ Public Class ZuneProxy
                                 Dim artistInstances As StreamReader = New StreamReader(Constants.DIR_RESPONDS & "artist_images-instance.xml")
                                 Dim artistEntryTmpl As String = artistEntries.ReadToEnd
                                 Dim artistInstanceTmpl As String = artistInstances.ReadToEnd
+                                artistEntries.Close()
+                                artistInstances.Close()
                                 Dim artistEntryRes As String = ""
 
                                 oS.LoadResponseFromFile(Constants.DIR_RESPONDS & "artist_images.xml")

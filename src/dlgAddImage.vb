@@ -5,9 +5,8 @@ Public Class dlgAddImage
     Public result As String, isLocal As Boolean
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        ' Rejects only when both boxes are empty; the checked option alone picks which text is
-        ' returned.
-        If txtLocal.Text = "" And txtURL.Text = "" Then
+        ' Rejects an empty box for the checked option, which alone picks which text is returned.
+        If IIf(RadioButton2.Checked, txtLocal.Text, txtURL.Text) = "" Then
             MsgBox("Please enter at least something... <3", MsgBoxStyle.Exclamation, "Add Image")
             Exit Sub
         End If

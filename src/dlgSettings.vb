@@ -20,12 +20,14 @@ Public Class dlgSettings
 
     ''' <summary>
     ''' Runs on every close, including Save, Cancel, Escape and the title bar, so the dialog cannot
-    ''' be dismissed until the folder holds Zune.exe.
+    ''' be dismissed until the folder holds Zune.exe. Any close but Save drops the bound edits.
     ''' </summary>
     Private Sub OnClose(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         If Not File.Exists(txtZunePath.Text & "\Zune.exe") Then
             MsgBox("Please select a valid path to your Zune Software", MsgBoxStyle.Critical, "Settings error")
             e.Cancel = True
+        ElseIf Me.DialogResult <> Windows.Forms.DialogResult.OK Then
+            My.Settings.Reload()
         End If
     End Sub
 

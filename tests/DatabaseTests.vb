@@ -22,6 +22,10 @@ Public Class DatabaseTests
         Assert.False(image.isLocal)
         Assert.Equal(ZuneImageType.Background, image.type)
         Assert.Same(artist, loaded.FindArtistByUUID(image.artistUUID))
-        IO.File.Delete(file)
+
+        Dim moved As String = file & ".moved"
+        IO.File.Move(file, moved)
+        Assert.Equal(moved, ZuneDatabase.Load(moved).dbFile)
+        IO.File.Delete(moved)
     End Sub
 End Class

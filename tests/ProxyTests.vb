@@ -85,6 +85,7 @@ Public Class ProxyTests
         Dim local As ZuneImage = AddImage(artist, ZuneImageType.Gallery, pictureFile)
         Assert.Equal(File.ReadAllBytes(pictureFile), AppFixture.Fetch("http://image.catalog.zune.net/v3.2/image/" & local.UUID))
 
+        Dim hits As Integer = 0
         Dim server As New HttpListener()
         server.Prefixes.Add("http://127.0.0.1:8879/")
         server.Start()
@@ -92,6 +93,7 @@ Public Class ProxyTests
                                       Try
                                           While True
                                               Dim context As HttpListenerContext = server.GetContext()
+                                              hits += 1
                                               context.Response.OutputStream.Write(File.ReadAllBytes(pictureFile), 0, CInt(New FileInfo(pictureFile).Length))
                                               context.Response.Close()
                                           End While
@@ -104,6 +106,11 @@ Public Class ProxyTests
             Dim remote As ZuneImage = AddImage(artist, ZuneImageType.Gallery, "http://127.0.0.1:8879/remote.png", False)
             Assert.Equal(File.ReadAllBytes(pictureFile), AppFixture.Fetch("http://image.catalog.zune.net/v3.2/image/" & remote.UUID))
             Assert.True(File.Exists(Zune_Customs.Constants.DIR_TEMP & remote.UUID & ".img"))
+
+            Dim hitsBefore As Integer = hits
+            remote.UpdateTemp()
+            Assert.Equal(File.ReadAllBytes(pictureFile), AppFixture.Fetch("http://image.catalog.zune.net/v3.2/image/" & remote.UUID))
+            Assert.Equal(hitsBefore, hits)
         Finally
             server.Stop()
         End Try
