@@ -16,7 +16,6 @@ Public Class ZuneDatabase
 
     Public Shared Function Load(ByVal file As String) As ZuneDatabase
         Dim db As New ZuneDatabase
-        Dim xdoc As New Xml.XmlDocument
         Dim xs As New Xml.Serialization.XmlSerializer(GetType(ZuneDatabase))
         db.dbFile = file
 
@@ -43,8 +42,6 @@ Public Class ZuneDatabase
     End Function
 
     Public Function Save(ByVal file As String) As Boolean
-        Dim s As New Xml.XmlWriterSettings()
-        s.Indent = True
         If Not IO.File.Exists(file) Then
             IO.File.Create(file).Close()
         End If

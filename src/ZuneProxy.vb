@@ -217,7 +217,6 @@ Public Class ZuneProxy
                 ' Images is keyed by the UUID text, so the matched UUID must equal the stored key
                 ' exactly; otherwise the upstream image is served.
                 If contentDB.Images.ContainsKey(UUID) Then
-                    Dim FinalImg As MemoryStream = New MemoryStream()
                     ' Local images are served straight from their URI; others from a copy in
                     ' DIR_TEMP named by UUID with ".img".
                     If contentDB.Images(UUID).isLocal = True Then
