@@ -46,7 +46,7 @@ Public Class ZuneHelpers
     ''' </summary>
     Public Shared Function GetArtistZuneUUID(ByVal name As String) As String
         Dim wc As New Net.WebClient
-        Dim regexURL As String = ""
+        Dim artistUUID As String = ""
         Dim url = "http://social.zune.net/search.aspx?keyword=" & HttpUtility.UrlEncode(name)
         Dim webcontent As String = wc.DownloadString(url)
 
@@ -56,11 +56,11 @@ Public Class ZuneHelpers
             If webcontent.Chars(iPosition).ToString = """" Then
                 Exit While
             End If
-            regexURL = webcontent.Chars(iPosition).ToString & regexURL
+            artistUUID = webcontent.Chars(iPosition).ToString & artistUUID
             iPosition -= 1
         End While
 
-        Return regexURL
+        Return artistUUID
 
     End Function
 
